@@ -78,7 +78,7 @@ Public Class frmmain
             Dim diar1 As IO.FileSystemInfo() = di.GetFileSystemInfos
             Dim dra As IO.FileSystemInfo
             For Each dra In diar1
-                If dra.Exists Then
+                If (dra.Attributes And FileAttributes.Directory) <> FileAttributes.Directory Then
                     lstFiles.Items.Add(dra.FullName)
                 End If
             Next
