@@ -167,6 +167,7 @@ Public Class FrmMainTests
         Run(Sub()
                 Drop(InFolder("a.txt", "b.log", "c.txt"))
                 form.txtExt1.Text = "txt"
+                'an empty list
                 form.txtExt2.Text = "md"
                 answers.Enqueue({"OK"})
                 form.btnDoIt.PerformClick()
@@ -187,16 +188,19 @@ Public Class FrmMainTests
     <Fact>
     Public Sub DoItReportsWhatItCannotDo()
         Run(Sub()
+                'an empty box
                 Drop(InFolder("a.txt"))
                 form.txtExt2.Text = ""
                 answers.Enqueue({"OK"})
                 form.btnDoIt.PerformClick()
 
+                'an empty list
                 form.txtExt2.Text = "md"
                 answers.Enqueue({"OK"})
                 form.btnDoIt.PerformClick()
                 Assert.True(File.Exists(Path.Combine(folder, "a.txt")))
 
+                'a listed file that is not there
                 Drop(InFolder("gone.txt", "c.txt"))
                 answers.Enqueue({"OK"})
                 form.btnDoIt.PerformClick()
