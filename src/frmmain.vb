@@ -91,9 +91,8 @@ Public Class frmmain
     End Function
     'A function to browse files from a folder and adds them to the list box
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFolder.Click
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
-            ' This check also stops a cancelled dialog that has no selected path.
             If Directory.Exists(FolderBrowserDialog1.SelectedPath) Then
                 Dim msgRslt As Object
                 msgRslt = MessageBox.Show("Do you want to include files from its sub-folders too?", "INFORMATION", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -114,7 +113,7 @@ Public Class frmmain
     End Sub
     'this sub gets file(s)
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFiles.Click
-        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             For Each file As String In OpenFileDialog1.FileNames
                 lstFiles.Items.Add(file)
@@ -164,7 +163,7 @@ Public Class frmmain
                 ProgressBar.Value = ((progress / tot) * 100)
                 Try
                     Dim fileinf As New FileInfo(file)
-                    Rename(fileinf.FullName, Replace(fileinf.FullName, fileinf.Extension, "." & txtExt2.Text))
+                    Rename(fileinf.FullName, Path.ChangeExtension(fileinf.FullName, txtExt2.Text))
                 Catch ex As Exception
                     ErrorList.Add("Can not change extension of " & file)
                 End Try
@@ -179,7 +178,7 @@ Public Class frmmain
                     ' The match is exact and case-sensitive, so "txt" does not pick up "a.TXT".
                     ' Files with any other extension are skipped without an error entry.
                     If "." & txtExt1.Text = fileinf.Extension Then
-                        Rename(fileinf.FullName, Replace(fileinf.FullName, fileinf.Extension, "." & txtExt2.Text))
+                        Rename(fileinf.FullName, Path.ChangeExtension(fileinf.FullName, txtExt2.Text))
                     End If
                 Catch ex As Exception
                     ErrorList.Add("Can not change extension of " & file)

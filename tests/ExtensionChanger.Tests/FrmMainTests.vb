@@ -10,14 +10,14 @@ Public Class FrmMainTests
     Private form As ExtensionChanger.frmmain
     'button to click, and the text to type as file name, for each modal window in turn
     Private ReadOnly answers As New Queue(Of String())
-    'modal windows answered that are still open; a dialog's window is used again
+    'modal windows answered that are still open; a dialog's window is used again, even at once
     Private ReadOnly answered As New HashSet(Of Form)
     'caption of each modal window answered, with the status shown behind it
     Private ReadOnly seen As New List(Of String)
 
     Public Sub New()
-        Directory.CreateDirectory(Path.Combine(folder, "old.d"))
-        For Each name As String In {"a.txt", "b.log", "c.txt", Path.Combine("old.d", "d.txt")}
+        Directory.CreateDirectory(Path.Combine(folder, "old.txt"))
+        For Each name As String In {"a.txt", "b.log", "c.txt", Path.Combine("old.txt", "d.txt")}
             File.WriteAllText(Path.Combine(folder, name), name)
         Next
     End Sub
@@ -55,9 +55,9 @@ Public Class FrmMainTests
     End Sub
 
     Private Sub AnswerModal(ByVal sender As Object, ByVal e As EventArgs)
-        answered.RemoveWhere(Function(f) Not f.Visible)
         For Each open As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If open.Modal AndAlso open.Visible AndAlso answered.Add(open) Then
+                AddHandler open.VisibleChanged, Sub(shut, args) answered.Remove(DirectCast(shut, Form))
                 seen.Add(open.Text & ": " & form.ToolStripStatusLabel1.Text)
                 If answers.Count = 0 Then
                     'a window no test looks for is shut, and seen shows it
@@ -116,6 +116,11 @@ Public Class FrmMainTests
                 form.btnAddFiles.PerformClick()
                 Assert.Equal(InFolder("a.txt", "b.log"), Listed())
                 Assert.Equal("Total Files: 2", form.lblFileCount.Text)
+
+                'a cancelled dialog adds nothing
+                answers.Enqueue({"Cancel"})
+                form.btnAddFiles.PerformClick()
+                Assert.Equal(InFolder("a.txt", "b.log"), Listed())
             End Sub)
     End Sub
 
@@ -133,18 +138,23 @@ Public Class FrmMainTests
                 answers.Enqueue({"OK"})
                 answers.Enqueue({"Yes"})
                 form.btnAddFolder.PerformClick()
-                Assert.Contains(Path.Combine(folder, "old.d", "d.txt"), Listed())
+                Assert.Contains(Path.Combine(folder, "old.txt", "d.txt"), Listed())
+                Assert.Equal("Total Files: 4", form.lblFileCount.Text)
+
+                'a cancelled dialog adds nothing
+                answers.Enqueue({"Cancel"})
+                form.btnAddFolder.PerformClick()
                 Assert.Equal("Total Files: 4", form.lblFileCount.Text)
             End Sub)
-        Assert.Equal({"Browse For Folder: Ready", "INFORMATION: Ready", "Browse For Folder: Ready", "INFORMATION: Ready"}, seen)
+        Assert.Equal({"Browse For Folder: Ready", "INFORMATION: Ready", "Browse For Folder: Ready", "INFORMATION: Ready", "Browse For Folder: Ready"}, seen)
     End Sub
 
     <Fact>
     Public Sub DropListsFilesAndAsksAboutAFolder()
         Run(Sub()
                 answers.Enqueue({"No"})
-                Assert.Equal(DragDropEffects.All, Drop(Path.Combine(folder, "old.d", "d.txt"), folder))
-                Assert.Equal(InFolder("a.txt", "b.log", "c.txt", Path.Combine("old.d", "d.txt")), Listed().OrderBy(Function(p) p))
+                Assert.Equal(DragDropEffects.All, Drop(Path.Combine(folder, "old.txt", "d.txt"), folder))
+                Assert.Equal(InFolder("a.txt", "b.log", "c.txt", Path.Combine("old.txt", "d.txt")), Listed().OrderBy(Function(p) p))
                 Assert.Equal("Total Files: 4", form.lblFileCount.Text)
             End Sub)
         Assert.Equal({"INFORMATION: Ready"}, seen)
@@ -165,22 +175,25 @@ Public Class FrmMainTests
     <Fact>
     Public Sub DoItChangesOneExtensionOrAll()
         Run(Sub()
-                Drop(InFolder("a.txt", "b.log", "c.txt"))
+                'a folder named like the extension keeps its name
+                Drop(InFolder("a.txt", "b.log", "c.txt", Path.Combine("old.txt", "d.txt")))
                 form.txtExt1.Text = "txt"
-                'an empty list
                 form.txtExt2.Text = "md"
                 answers.Enqueue({"OK"})
                 form.btnDoIt.PerformClick()
                 Assert.Equal(InFolder("a.md", "b.log", "c.md"), Directory.GetFiles(folder).OrderBy(Function(p) p))
+                Assert.True(File.Exists(Path.Combine(folder, "old.txt", "d.md")))
                 Assert.Empty(Listed())
                 Assert.Equal("Ready", form.ToolStripStatusLabel1.Text)
 
-                Drop(InFolder("a.md", "b.log"))
+                'a file with no extension gets one
+                File.WriteAllText(Path.Combine(folder, "e"), "e")
+                Drop(InFolder("a.md", "b.log", "e"))
                 form.txtExt1.Text = "*"
                 form.txtExt2.Text = "bak"
                 answers.Enqueue({"OK"})
                 form.btnDoIt.PerformClick()
-                Assert.Equal(InFolder("a.bak", "b.bak", "c.md"), Directory.GetFiles(folder).OrderBy(Function(p) p))
+                Assert.Equal(InFolder("a.bak", "b.bak", "c.md", "e.bak"), Directory.GetFiles(folder).OrderBy(Function(p) p))
             End Sub)
         Assert.Equal({"SUCCESS!: Completed", "SUCCESS!: Completed"}, seen)
     End Sub
