@@ -90,7 +90,7 @@ Public Class frmmain
         End Try
     End Function
     'A function to browse files from a folder and adds them to the list box
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFolder.Click
+    Private Sub btnAddFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFolder.Click
         If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             If Directory.Exists(FolderBrowserDialog1.SelectedPath) Then
@@ -112,7 +112,7 @@ Public Class frmmain
         lblFileCount.Text = "Total Files: " & lstFiles.Items.Count
     End Sub
     'this sub gets file(s)
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFiles.Click
+    Private Sub btnAddFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFiles.Click
         If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             For Each file As String In OpenFileDialog1.FileNames
