@@ -51,15 +51,15 @@ Public Class frmmain
         Dim di As New IO.DirectoryInfo(path)
 
         Try
-            Dim diar1 As IO.FileSystemInfo() = di.GetFileSystemInfos
-            Dim dra As IO.FileSystemInfo
-            For Each dra In diar1
+            Dim entries As IO.FileSystemInfo() = di.GetFileSystemInfos
+            Dim entry As IO.FileSystemInfo
+            For Each entry In entries
                 ' A subfolder that cannot be read makes only its own call return False. Files
                 ' already listed stay, and the result is not checked.
-                If (dra.Attributes And FileAttributes.Directory) = FileAttributes.Directory Then
-                    RecursiveSearch(dra.FullName)
+                If (entry.Attributes And FileAttributes.Directory) = FileAttributes.Directory Then
+                    RecursiveSearch(entry.FullName)
                 Else
-                    lstFiles.Items.Add(dra.FullName)
+                    lstFiles.Items.Add(entry.FullName)
                 End If
             Next
 
@@ -75,11 +75,11 @@ Public Class frmmain
         Dim di As New IO.DirectoryInfo(path)
 
         Try
-            Dim diar1 As IO.FileSystemInfo() = di.GetFileSystemInfos
-            Dim dra As IO.FileSystemInfo
-            For Each dra In diar1
-                If (dra.Attributes And FileAttributes.Directory) <> FileAttributes.Directory Then
-                    lstFiles.Items.Add(dra.FullName)
+            Dim entries As IO.FileSystemInfo() = di.GetFileSystemInfos
+            Dim entry As IO.FileSystemInfo
+            For Each entry In entries
+                If (entry.Attributes And FileAttributes.Directory) <> FileAttributes.Directory Then
+                    lstFiles.Items.Add(entry.FullName)
                 End If
             Next
 
