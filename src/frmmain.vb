@@ -13,16 +13,14 @@ Public Class frmmain
 
         ' Get The Dropped Objects
         MyFiles = DirectCast(e.Data.GetData(DataFormats.FileDrop), String())
-        Dim msgRslt As Object
         'validates dropped objects as File(s) & Folder(s)
         For i = 0 To MyFiles.Length - 1
             ' Paths are added without a duplicate check. A path listed twice is renamed on its
             ' first pass and fails on its second, adding an error entry.
             If Directory.Exists(MyFiles(i)) Then
                 'object is a Folder
-                msgRslt = MessageBox.Show("The dropped Item is a Folder. Do you want to include files from its sub-folders too?", "INFORMATION", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                 ' The sub-folder question is asked once for each dropped folder.
-                If msgRslt = DialogResult.Yes Then
+                If MessageBox.Show("The dropped Item is a Folder. Do you want to include files from its sub-folders too?", "INFORMATION", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     RecursiveSearch(MyFiles(i))
                 Else
                     SimpleSearch(MyFiles(i))
@@ -94,9 +92,7 @@ Public Class frmmain
         If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             If Directory.Exists(FolderBrowserDialog1.SelectedPath) Then
-                Dim msgRslt As Object
-                msgRslt = MessageBox.Show("Do you want to include files from its sub-folders too?", "INFORMATION", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-                If msgRslt = DialogResult.Yes Then
+                If MessageBox.Show("Do you want to include files from its sub-folders too?", "INFORMATION", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     RecursiveSearch(FolderBrowserDialog1.SelectedPath)
                 Else
                     SimpleSearch(FolderBrowserDialog1.SelectedPath)
@@ -152,13 +148,13 @@ Public Class frmmain
         End If
 
         ToolStripStatusLabel1.Text = "Renaming..."
-        Dim tot As Object = lstFiles.Items.Count
-        Dim progress As Object = 1
+        Dim tot As Integer = lstFiles.Items.Count
+        Dim progress As Integer = 1
         'changes all files extension to * or specific extension from user input
         If txtExt1.Text = "*" Then
             For Each file As Object In lstFiles.Items
                 ' progress starts at 1, so the bar counts the current file as reached; with 4
-                ' files it reads 25, 50, 75, 100. The Object operands make this a floating
+                ' files it reads 25, 50, 75, 100. VB's / operator makes this a floating
                 ' division, and the result is rounded into the Integer Value, so 1 of 3 shows 33.
                 ProgressBar.Value = ((progress / tot) * 100)
                 Try
